@@ -1,4 +1,4 @@
-Imports TRZR_ClassLibrary
+Imports TALNOREL_ClassLibrary
 
 Public Class frmExcept
 
