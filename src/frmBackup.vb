@@ -406,8 +406,9 @@ Public Class frmBackup
         Dim lvName As String = e.ClickedItem.Name
         Select Case lvName
             Case "mnOperation"
-                ' A relative path, resolved against the process's current directory.
-                Dim HelpPath As String = "Html\Help.html"
+                ' Resolved against the process's current directory. It is joined to it so that a
+                ' platform that maps "\" only in full paths finds it too.
+                Dim HelpPath As String = CurDir() & "\Html\Help.html"
                 If System.IO.File.Exists(HelpPath) Then
 
                     System.Diagnostics.Process.Start(HelpPath)
