@@ -57,7 +57,9 @@ Public Class frmBackup
     Private Sub frmBackup_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
         'フォームサイズの変更のチェック
-        If WindowState = FormWindowState.Minimized Then
+        ' While the icon shows, the window is already in the tray: showing it again may still
+        ' report the minimized state (Mono does), which is no new minimize.
+        If WindowState = FormWindowState.Minimized And Not NotifyIcon1.Visible Then
             '最小化されたら
 
             Me.Visible = False          'NICの非表示時と比べてこの瞬間は表示するのが望ましい。トレイアイコンのクリックができない場合の予防策
@@ -210,7 +212,8 @@ Public Class frmBackup
             ' Application.DoEvents. This test keeps the runs from nesting.
             If mnExit.Enabled Then
                 ' The timer stops before the run so the matching minute cannot fire again mid-run.
-                ' AutoBackupReadySub then restarts the one-second polling.
+                ' AutoBackupReadySub then restarts the polling, a minute later so that the minute
+                ' just run cannot fire again either.
                 Timer1.Stop()
 
                 '通知バーの情報をクリア
@@ -219,6 +222,7 @@ Public Class frmBackup
                 MsgFlag = False     'メッセージを表示すべきでない
                 doBackupSub()
                 AutoBackupReadySub()
+                Timer1.Interval = 60000
             Else
                 LogFileOutputSub("バックアップ中のため新たなバックアップは実行できません")
                 MessageOutputSub("バックアップ中のため新たにバックアップは実行できません", Color.Red)
@@ -456,6 +460,7 @@ Public Class frmBackup
         Try
             '変数初期化
             startTime = Now()
+            InvKensu = 0
 
             Call LogFileOutputSub("")
             Call LogFileOutputSub("バックアップが始まりました。")
@@ -543,7 +548,8 @@ Public Class frmBackup
             ControlEnabledSub(True)    'コントロールの状態を解除
             ProgressBar1.Value = 0      'プログレスバーのクリア
             Label12.Text = ""           '下側ラベルのクリア
-            ssLabel1.Text = ""
+            ' A scheduled run while hidden leaves its report in the status bar (MessageOutputSub).
+            If Me.Visible Or MsgFlag Then ssLabel1.Text = ""
             Me.Cursor = Cursors.Default
 
         End Try

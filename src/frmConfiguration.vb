@@ -93,9 +93,8 @@ Friend Class frmConfiguration
 
         err = False
 
-        ' ComboBox1 is visible only while CheckBox2 is checked, so an empty time blocks saving
-        ' only when automatic backup is on.
-        If ComboBox1.Visible Then
+        ' An empty time blocks saving only when automatic backup is on.
+        If CheckBox2.Checked Then
             If ComboBox1.Text = "" Then
                 MsgBox("バックアップ時刻が指定されていません。", MsgBoxStyle.Critical, "徒然Backup.NX")
                 err = True
