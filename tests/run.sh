@@ -7,4 +7,4 @@ cd "$(dirname "$0")/.."
 dotnet build tests/ZenviRenNX.Tests.vbproj || exit 1
 runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
 HOME=$(mktemp -d) MONO_IOMAP=all LANG=ja_JP.UTF-8 timeout 1800 xvfb-run -a \
-    sh -c "openbox >/dev/null 2>&1 & sleep 1; mono $runner tests/bin/Debug/net48/ZenviRenNX.Tests.dll"
+    sh -c "openbox >/dev/null 2>&1 & sleep 2; mono $runner tests/bin/Debug/net48/ZenviRenNX.Tests.dll"
