@@ -78,7 +78,7 @@ Public Class JobTests
         Dim root As String = StartProgram()
         IO.Directory.CreateDirectory(root & "/sub")
         WriteLines(SrcInfoFilePath, "2" & vbTab & root)
-        WriteLines(ExceptFolderPath, "/other" & vbTab & "/other/y")
+        WriteLines(ExceptFolderPath, "/other" & vbTab & "/other/y", root & vbTab & root & "/old")
         Dim rowsShown As Integer = -1
 
         Using fm As frmBackup = ShowMain(),
@@ -89,10 +89,10 @@ Public Class JobTests
                   End Sub,
                   DialogScript.ChooseFolder(root & "/sub"),
                   DialogScript.Press("登録"))
-            Assert.NotEqual(Color.Pink, fm.DataGridView1.Item(3, 0).Style.BackColor)
             ClickCell(fm.DataGridView1, 3, 0)
-            Assert.Equal(0, rowsShown)
-            Assert.Equal({"/other" & vbTab & "/other/y", root & vbTab & root & "/sub"}, ReadLines(ExceptFolderPath))
+            Assert.Equal(1, rowsShown)
+            Assert.Equal({"/other" & vbTab & "/other/y", root & vbTab & root & "/old", root & vbTab & root & "/sub"},
+                         ReadLines(ExceptFolderPath))
             Assert.Equal(Color.Pink, fm.DataGridView1.Item(3, 0).Style.BackColor)
         End Using
     End Sub
@@ -251,6 +251,7 @@ Public Class JobTests
             Assert.Equal(CStr(ColorTranslator.ToWin32(config.Label1.BackColor)), GetSetting(App, "Startup", "MainBgColor"))
             Assert.True(MinimumFlag And AutoBackupFlag)
             Assert.Equal("07:05にﾊﾞｯｸｱｯﾌﾟがｽｹｼﾞｭｰﾘﾝｸﾞされています", fm.ssLabel2.Text)
+            Assert.Equal(BaseMiddleColor2, fm.DataGridView1.ColumnHeadersDefaultCellStyle.BackColor)
             Assert.False(config.kosinBtn.Enabled)
             fm.Timer1.Stop()
         End Using
@@ -291,7 +292,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub Job13_RunFromTheTrayAnimatesTheIconAndReports()
+    Sub Job13_RunFromTheTrayEndsItsAnimationWithABalloon()
         Dim root As String = StartProgram()
         BkupFolder = root & "/dest"
         IO.Directory.CreateDirectory(BkupFolder)
