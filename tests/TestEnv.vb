@@ -30,10 +30,11 @@ Module TestEnv
 
     ''' <summary>An earlier backup generation, dated when (Mono reads the creation time from it).</summary>
     Function MakeGeneration(dest As String, name As String, [when] As Date) As String
-        Dim path As String = MakeFile(dest & "/" & name & "/old.txt")
-        IO.Directory.SetCreationTime(dest & "/" & name, [when])
-        IO.Directory.SetLastWriteTime(dest & "/" & name, [when])
-        Return dest & "/" & name
+        Dim folder As String = dest & "/" & name
+        MakeFile(folder & "/old.txt")
+        IO.Directory.SetCreationTime(folder, [when])
+        IO.Directory.SetLastWriteTime(folder, [when])
+        Return folder
     End Function
 
     Sub WriteLines(path As String, ParamArray lines() As String)
