@@ -96,9 +96,10 @@ Public Class frmExcept
             fodBrowser.Description = "バックアップから除外するフォルダを指定して下さい"
 
             If fodBrowser.ShowDialog() = DialogResult.OK Then
-                ' The picked path must be strictly longer than the target and start with it, so
-                ' the target itself is rejected. The same folder can be added more than once.
-                If fodBrowser.SelectedPath.Length > BkupTarFolderLink.Length AndAlso fodBrowser.SelectedPath.Substring(0, BkupTarFolderLink.Length) = BkupTarFolderLink Then
+                ' The picked path must be strictly longer than the target and start with it and a
+                ' separator, so the target itself and a sibling whose name only begins with the
+                ' target's are rejected. The same folder can be added more than once.
+                If fodBrowser.SelectedPath.Length > BkupTarFolderLink.Length AndAlso fodBrowser.SelectedPath.StartsWith(BkupTarFolderLink.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar, StringComparison.Ordinal) Then
                     DataGridView1.Rows.Add()
                     ' RowCount already includes the new row, so numbering is 1-based. With 3 rows,
                     ' the new row shows 3.
