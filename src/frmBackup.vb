@@ -344,8 +344,10 @@ Public Class frmBackup
                             ' so that folder must be writable for pruning to work.
                             Dim WorkFilePath As String = BkupFolder & "\" & "WorkFile.txt"
 
-                            Dim sr As New System.IO.StreamReader(LogFilePath, System.Text.Encoding.GetEncoding("shift_jis"))
+                            ' The work file is opened first, so that a failure to create it leaves
+                            ' no reader holding the log open.
                             Dim sw As New System.IO.StreamWriter(WorkFilePath, False, System.Text.Encoding.GetEncoding("shift_jis"))
+                            Dim sr As New System.IO.StreamReader(LogFilePath, System.Text.Encoding.GetEncoding("shift_jis"))
 
                             ' Leading lines are dropped until the first line whose first 10
                             ' characters parse as a date not older than one month. From that line
