@@ -1120,10 +1120,12 @@ Public Class frmBackup
 
                             End If
                         End If
-
-                        '最後に表示
-                        Call DataGridView1DispSub()
                     End If
+
+                    ' Redrawn after any removal, so that the pink marking follows the rows that
+                    ' shifted up.
+                    '最後に表示
+                    Call DataGridView1DispSub()
 
 
                 End If
