@@ -967,8 +967,9 @@ Public Class frmBackup
                     Dim AddStr As String = vSt.SelectedPath
                     Dim JyufukuFlag As Boolean = False
 
-                    ' The duplicate test is case-sensitive and needs a "\" right after the shorter
-                    ' path. So "D:\Work\a" clashes with "D:\Work", but "D:\Work2" does not.
+                    ' The duplicate test is case-sensitive and needs a separator ("\" on Windows)
+                    ' right after the shorter path. So "D:\Work\a" clashes with "D:\Work", but
+                    ' "D:\Work2" does not.
                     If DgvStr.Length = AddStr.Length Then
                         '文字数が同じ場合
 
@@ -979,7 +980,7 @@ Public Class frmBackup
                     ElseIf DgvStr.Length < AddStr.Length Then
                         'DGV文字数が追加する文字数より小さい場合
                         If AddStr.Substring(0, DgvStr.Length) = DgvStr AndAlso
-                                    AddStr.Substring(DgvStr.Length, 1) = "\" Then
+                                    AddStr.Substring(DgvStr.Length, 1) = IO.Path.DirectorySeparatorChar Then
                             '重複している場合
 
                             JyufukuFlag = True
@@ -988,7 +989,7 @@ Public Class frmBackup
                         'DGV文字数が追加する文字数より多い場合
 
                         If DgvStr.Substring(0, AddStr.Length) = AddStr AndAlso
-                                    DgvStr.Substring(AddStr.Length, 1) = "\" Then
+                                    DgvStr.Substring(AddStr.Length, 1) = IO.Path.DirectorySeparatorChar Then
                             '重複している場合
 
                             JyufukuFlag = True

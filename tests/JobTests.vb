@@ -44,13 +44,16 @@ Public Class JobTests
     <Fact>
     Sub Job04_ChosenFolderIsAddedOnceAsAFolderRow()
         Dim folder As String = StartProgram()
+        IO.Directory.CreateDirectory(folder & "/sub")
         Using fm As frmBackup = ShowMain(),
-              script As New DialogScript(DialogScript.ChooseFolder(folder), DialogScript.ChooseFolder(folder), DialogScript.Press("OK"))
+              script As New DialogScript(DialogScript.ChooseFolder(folder), DialogScript.ChooseFolder(folder), DialogScript.Press("OK"),
+                                         DialogScript.ChooseFolder(folder & "/sub"), DialogScript.Press("OK"))
+            fm.FolderSelBtn.PerformClick()
             fm.FolderSelBtn.PerformClick()
             fm.FolderSelBtn.PerformClick()
             Assert.Equal(1, fm.DataGridView1.RowCount)
             Assert.Equal({"2" & vbTab & folder}, ReadLines(SrcInfoFilePath))
-            Assert.Contains("他のフォルダのパスと重複しているため選択を無視します。", script.Seen)
+            Assert.Equal(2, script.Seen.FindAll(Function(m) m = "他のフォルダのパスと重複しているため選択を無視します。").Count)
         End Using
     End Sub
 
