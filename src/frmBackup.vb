@@ -1243,8 +1243,8 @@ Public Class frmBackup
     'ログファイル出力
     Private Sub LogFileOutputSub(ByVal logStr As String)
         Dim writer As New System.IO.StreamWriter(LogFilePath, True, System.Text.Encoding.GetEncoding("shift_jis"))
-        ' An empty string writes a bare blank line with no timestamp. 1112 uses this to separate
-        ' runs in the log.
+        ' An empty string writes a bare blank line with no timestamp. doBackupSub uses this to
+        ' separate runs in the log.
         If logStr <> "" Then
             writer.WriteLine(Now.ToString() & " " & logStr)
         Else
