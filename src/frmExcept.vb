@@ -42,7 +42,7 @@ Public Class frmExcept
             Dim sr As New System.IO.StreamReader(ExceptFolderPath, System.Text.Encoding.GetEncoding("shift_jis"))
             While sr.Peek() > -1
                 Dim line As String = sr.ReadLine()
-                Dim FileDataAry As String() = line.Split(Chr(9)) '　chr(9) = vbtab
+                Dim FileDataAry As String() = line.Split(vbTab)
                 ' Each line is "target folder<TAB>excluded folder". Lines for other targets are
                 ' kept as they are. Lines for the current target are dropped here and rewritten
                 ' from the grid below.
@@ -152,7 +152,7 @@ Public Class frmExcept
         If System.IO.File.Exists(ExceptFolderPath) Then
             Dim xx As Integer = -1
             For Each line As String In System.IO.File.ReadAllLines(ExceptFolderPath, System.Text.Encoding.GetEncoding("shift_jis"))
-                Dim DataAry() As String = line.Split(Chr(9))
+                Dim DataAry() As String = line.Split(vbTab)
                 ' Pads the split result to exactly two fields. A line without a tab still gets
                 ' index 1 (Nothing), and any fields after the second are dropped.
                 ReDim Preserve DataAry(1)
