@@ -756,7 +756,7 @@ Public Class frmBackup
                 'ファイルの場合
 
                 'まずコピー先でのフォルダ生成
-                Dim vDir As String = System.IO.Path.GetDirectoryName(DGV1Str).ToString.Replace(":", "")
+                Dim vDir As String = System.IO.Path.GetDirectoryName(DGV1Str).Replace(":", "")
 
                 ' "C:\Data" becomes "C\Data" once the colon is removed. For a UNC path such as
                 ' "\\host\share\dir", the leading "\\" is dropped so the result nests as
@@ -796,7 +796,7 @@ Public Class frmBackup
             Else
                 'フォルダーの場合
 
-                Dim FolderName As String = DGV1Str.ToString.Replace(":", "")
+                Dim FolderName As String = DGV1Str.Replace(":", "")
                 If FolderName.Substring(0, 2) = "\\" Then FolderName = FolderName.Substring(2)
 
                 '以下、ファイルコピー処理
