@@ -16,11 +16,7 @@ Public Class frmExcept
     End Sub
     Public Sub frmExcept_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         'フォームのグラデーション
-        Dim gcFrm As New Gradation
-        With gcFrm
-            .ControlGradation(Me, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
-        End With
-        gcFrm = Nothing
+        Call New Gradation().ControlGradation(Me, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
 
     End Sub
 

@@ -10,9 +10,7 @@ Public Class frmHistory
   End Sub
 
   Private Sub frmHistory_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-    Dim gra As New Gradation
-    gra.ControlGradation(Me, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
-    gra = Nothing
+    Call New Gradation().ControlGradation(Me, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 3)
   End Sub
 
   Private Sub frmHistory_Shown(sender As Object, e As EventArgs) Handles Me.Shown
