@@ -43,27 +43,27 @@ End Sub
     Me.Close()
   End Sub
   Private Sub BkupHistoryReadAndDispSub(syori As Integer)
-    Dim cCt1 As Integer = Module1.BkupFolderGet
+    Dim GenerationCount As Integer = Module1.BkupFolderGet
     Application.DoEvents()
     Me.Cursor = Cursors.WaitCursor
 
-    Call bkupHistoryReadSub(syori, cCt1)
+    Call bkupHistoryReadSub(syori, GenerationCount)
 
     Me.Cursor = Cursors.Default
   End Sub
 
-  Private Sub bkupHistoryReadSub(syori As Integer, cCt1 As Integer)
-    If cCt1 > 0 Then
-      For ii1 = 0 To cCt1 - 1
+  Private Sub bkupHistoryReadSub(syori As Integer, GenerationCount As Integer)
+    If GenerationCount > 0 Then
+      For ii1 = 0 To GenerationCount - 1
         ' The grid grows one row per pass so each row shows as it is filled.
         DataGridView1.RowCount = ii1 + 1
         ' The last table entry goes in the top row.
-        Dim ii2 As Integer = cCt1 - 1 - ii1
-        Dim ss1 As String = CStr(crDateTbl(ii2))
+        Dim ii2 As Integer = GenerationCount - 1 - ii1
+        Dim crDateStr As String = CStr(crDateTbl(ii2))
         DataGridView1.Rows(ii1).Cells(0).Value = (ii1 + 1)
         ' This cuts two characters from the front and three from the end, so the string needs at
         ' least five characters.
-        DataGridView1.Rows(ii1).Cells(1).Value = ss1.Substring(2, ss1.Length - 5)
+        DataGridView1.Rows(ii1).Cells(1).Value = crDateStr.Substring(2, crDateStr.Length - 5)
         DataGridView1.Rows(ii1).Cells(2).Value = dirPathTbl(ii2)
         If syori = 0 Then
           DataGridView1.Rows(ii1).Cells(3).Value = "-"
