@@ -339,7 +339,7 @@ Public Class frmBackup
                         Case vbYes
                             '「はい」が選択されたとき
 
-                            Dim ImoFlag As Boolean = False
+                            Dim KeepFlag As Boolean = False
                             ' The temporary file is written inside the backup destination folder,
                             ' so that folder must be writable for pruning to work.
                             Dim WorkFilePath As String = BkupFolder & "\" & "WorkFile.txt"
@@ -355,7 +355,7 @@ Public Class frmBackup
                             ' log becomes empty.
                             Do While sr.Peek() > -1
                                 Dim buff As String = sr.ReadLine
-                                If ImoFlag = False Then
+                                If KeepFlag = False Then
                                     '基本的にまだ最初の行の場合
 
                                     If buff.Length >= 10 Then
@@ -366,15 +366,15 @@ Public Class frmBackup
                                             If buff.Substring(0, 10) < Today.AddMonths(-1).ToString("yyyy/MM/dd") Then
                                                 'ログ開始日が過去1か月より古い:ここでは処理を行わない
                                             Else
-                                                'ログ開始日が過去1か月以内:ここでImoFlag=True
-                                                ImoFlag = True
+                                                'ログ開始日が過去1か月以内:ここでKeepFlag=True
+                                                KeepFlag = True
 
                                             End If
                                         End If
                                     End If
                                 End If
 
-                                If ImoFlag = True Then
+                                If KeepFlag = True Then
                                     'フラグonの行以降を書き込む
 
                                     sw.WriteLine(buff)
