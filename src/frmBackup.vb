@@ -947,16 +947,16 @@ Public Class frmBackup
 
     Private Sub FolderSelBtn_Click(sender As Object, e As EventArgs) Handles FolderSelBtn.Click
 
-        Using vSt As New FolderBrowserDialog()
+        Using fodBrowser As New FolderBrowserDialog()
             '自分のPC上に存在するフォルダのみを選択できるようにする
-            vSt.RootFolder = Environment.SpecialFolder.MyComputer
+            fodBrowser.RootFolder = Environment.SpecialFolder.MyComputer
             '新しいフォルダを作成ボタンを表示する（デフォルトTrue）
-            vSt.ShowNewFolderButton = False
+            fodBrowser.ShowNewFolderButton = False
             'ダイアログのタイトルを指定する
-            vSt.Description = "バックアップするフォルダを指定して下さい"
+            fodBrowser.Description = "バックアップするフォルダを指定して下さい"
 
             'ダイアログを表示する
-            If vSt.ShowDialog() = DialogResult.OK Then
+            If fodBrowser.ShowDialog() = DialogResult.OK Then
 
                 '対象フォルダをグリッドに追加
 
@@ -964,7 +964,7 @@ Public Class frmBackup
                 For ii As Integer = 0 To DataGridView1.RowCount - 1
 
                     Dim DgvStr As String = DataGridView1.Item(1, ii).Value
-                    Dim AddStr As String = vSt.SelectedPath
+                    Dim AddStr As String = fodBrowser.SelectedPath
                     Dim JyufukuFlag As Boolean = False
 
                     ' The duplicate test is case-sensitive and needs a separator ("\" on Windows)
@@ -1007,7 +1007,7 @@ Public Class frmBackup
 
                 Me.DataGridView1.Rows.Add()
                 DataGridView1.Item(0, DataGridView1.RowCount - 1).Value = DataGridView1.RowCount
-                DataGridView1.Item(1, DataGridView1.RowCount - 1).Value = vSt.SelectedPath
+                DataGridView1.Item(1, DataGridView1.RowCount - 1).Value = fodBrowser.SelectedPath
                 DataGridView1.Item(1, DataGridView1.RowCount - 1).Tag = 2
 
 
