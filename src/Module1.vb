@@ -1,7 +1,5 @@
 Option Explicit On
 
-Imports System.Drawing.Drawing2D
-Imports System.Drawing
 Imports TALNOREL_ClassLibrary
 
 Module Module1
